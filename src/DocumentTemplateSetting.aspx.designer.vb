@@ -1,4 +1,4 @@
-Partial Class DocumentSetting_DocumentTemplateSetting
+Partial Public Class DocumentSetting_DocumentTemplateSetting
 
     Protected WithEvents Head1 As Global.System.Web.UI.HtmlControls.HtmlHead
     Protected WithEvents menu As UserControl_Menu
