@@ -1,5 +1,5 @@
 #!/bin/bash
-# Starts MariaDB, builds, and serves src/ at 127.0.0.1:8080 (Mono FastCGI behind nginx), logs in logs/
+# Starts MariaDB and serves src/ at 127.0.0.1:8080, logs in logs/
 pkill -f 'mono-server4|nginx.conf'
 set -e
 cd "$(dirname "$0")"

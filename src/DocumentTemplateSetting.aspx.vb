@@ -66,6 +66,10 @@ Partial Class DocumentSetting_DocumentTemplateSetting
         End If
     End Sub
 
+    Protected Sub Page_Unload(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Unload
+        objCnn.Close()
+    End Sub
+
     Public Sub LoadCurrentDocumentTemplateSetting()
         Dim arrList As List(Of DocumentTemplateSetting_Data) = Documents.GetDocumentTemplateSetting(objDB, objCnn, langID)
 
@@ -77,7 +81,6 @@ Partial Class DocumentSetting_DocumentTemplateSetting
             strBuild.Append("<td style=""text-align:center;"">" & arrList(i).MaxLenTemplatecode & "</td>")
             Dim editLink As String = "<a href=""" & System.Web.HttpUtility.HtmlAttributeEncode("DocumentTemplateSetting_Edit.aspx?EditDocumentTypeID=" & arrList(i).DocumentTypeID & "&" & pms_url) & """>" & InventoryUtil.GetLangText(ListLangData, 4, "Edit") & "</a>"
             strBuild.Append("<td style=""text-align:center;"">" & editLink & "</td>")
-            strBuild.Append("</td>")
             strBuild.Append("</tr>")
         Next
         trDetail.Text = strBuild.ToString
