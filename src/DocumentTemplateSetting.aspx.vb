@@ -51,8 +51,6 @@ Partial Class DocumentSetting_DocumentTemplateSetting
 
             pms_url = "&LangID=" & langID & "&StaffID=" & staffID & "&StaffRoleID=" & staffRoleID & "&InvenID=" & System.Web.HttpUtility.UrlEncode(Request.QueryString("InvenID"))
 
-            Dim strErrMsg As String = ""
-
             SetLanguage()
             xUtilsFunc.FormatParam(formatObject, langID, objCnn)
 
@@ -88,7 +86,6 @@ Partial Class DocumentSetting_DocumentTemplateSetting
 
     Public Sub SetLanguage()
         Try
-            Dim currentIndex As Integer = 0
             Dim langFileName As String = "Language02.xml"
             Dim strLangPath As String = Request.PhysicalApplicationPath
             strLangPath = strLangPath & "\Resources\"
